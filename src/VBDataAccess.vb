@@ -111,7 +111,7 @@ ErrHandler:
         arrdblData = objDataAccess.ReadData()
 
         ' Show the data lenght
-        MsgBox("Data quantity: " & UBound(arrdblData))
+        MsgBox("Data quantity: " & (UBound(arrdblData) + 1))
 
         ' Determine the number of data to display
         If (UBound(arrdblData)) > 50 Then ' If the number of data is more than 50
@@ -185,7 +185,7 @@ ErrHandler:
         arrdblData = objDataAccess.ReadAscan(CInt(txtX.Text), CInt(txtY.Text))
 
         ' Show the A scan size
-        MsgBox("Data quantity: " & UBound(arrdblData))
+        MsgBox("Data quantity: " & (UBound(arrdblData) + 1))
 
         ' Determine the number of data to display
         If (UBound(arrdblData)) > 50 Then ' If the number of data is more than 50
