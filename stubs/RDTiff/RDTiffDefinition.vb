@@ -222,8 +222,9 @@ Namespace RDTiffDefinition
                 End If
                 m_arrValues(i) = sngValue
             Next
-            If m_arrValues.Length <> CLng(ScanQuantity) * IndexQuantity * SampleQuantity Then
-                Throw New InvalidDataException("DataGroup " & Name & " holds " & m_arrValues.Length & " values, not ScanQuantity x IndexQuantity x SampleQuantity = " & CLng(ScanQuantity) * IndexQuantity * SampleQuantity & ".")
+            Dim lngExpected As Long = CLng(ScanQuantity) * IndexQuantity * SampleQuantity
+            If m_arrValues.Length <> lngExpected Then
+                Throw New InvalidDataException("DataGroup " & Name & " holds " & m_arrValues.Length & " values, not ScanQuantity x IndexQuantity x SampleQuantity = " & lngExpected & ".")
             End If
         End Sub
 
