@@ -16,6 +16,7 @@ Partial Friend Class VBDataAccess
     ''' This is replaced on each file open and set to Nothing when the form closes.
     ''' </summary>
     Private m_objChannels As RDTiffDefinition.Channels = Nothing ' Rdtiff channel collection
+    Private m_lstBeamIds As New List(Of Integer) ' Collection index of each beam in the beam list
     Private m_dblSoundspeed As Double ' Rdtiff part sound speed
 
 #Region "File management functions"
@@ -92,8 +93,8 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         ' The combo indexes are 0-based and the file collections are indexed from 1, so every
-        ' lookup adds 1. With no selection, SelectedIndex is -1, the index becomes 0, and the
-        ' error handler reports the failure.
+        ' lookup adds 1; the beam is looked up through m_lstBeamIds. With no selection,
+        ' SelectedIndex is -1, the lookup fails, and the error handler reports the failure.
         Dim objDataGroup As DataGroup
         Dim objDataAccess As IDataAccess
         Dim arrdblData() As Single
@@ -102,7 +103,7 @@ ErrHandler:
         Dim strValue As String
 
         ' Get the data group
-        objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(cboBeam.SelectedIndex + 1).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
+        objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(m_lstBeamIds(cboBeam.SelectedIndex)).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
 
         ' Get the data access
         objDataAccess = objDataGroup.DataAccess
@@ -176,7 +177,7 @@ ErrHandler:
         Dim strValue As String
 
         ' Get the data group
-        objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(cboBeam.SelectedIndex + 1).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
+        objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(m_lstBeamIds(cboBeam.SelectedIndex)).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
 
         ' Get the data access
         objDataAccess = objDataGroup.DataAccess
@@ -230,7 +231,7 @@ ErrHandler:
     Private Sub cboBeam_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboBeam.SelectedIndexChanged
 
         ' Read the gate of the selected channel and beam
-        Call Me.ReadGates(cboChannel.SelectedIndex + 1, cboBeam.SelectedIndex + 1)
+        Call Me.ReadGates(cboChannel.SelectedIndex + 1, m_lstBeamIds(cboBeam.SelectedIndex))
 
     End Sub
 
@@ -259,9 +260,9 @@ ErrHandler:
         Dim objDataGroup As DataGroup
 
         ' If there is a data group on the gate
-        If (m_objChannels(cboChannel.SelectedIndex + 1).Beams(cboBeam.SelectedIndex + 1).Gates(cboGate.SelectedIndex + 1).DataGroups.Count > 0) Then
+        If (m_objChannels(cboChannel.SelectedIndex + 1).Beams(m_lstBeamIds(cboBeam.SelectedIndex)).Gates(cboGate.SelectedIndex + 1).DataGroups.Count > 0) Then
             ' Get the datagroup
-            objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(cboBeam.SelectedIndex + 1).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
+            objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(m_lstBeamIds(cboBeam.SelectedIndex)).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
 
             ' If the data group is an ascan
             If (objDataGroup.Type = EDataGroupType.dgtAll) Then
@@ -287,7 +288,7 @@ ErrHandler:
     Private Sub cboGate_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboGate.SelectedIndexChanged
 
         ' Read data group
-        Call Me.ReadDataGroups(cboChannel.SelectedIndex + 1, cboBeam.SelectedIndex + 1, cboGate.SelectedIndex + 1)
+        Call Me.ReadDataGroups(cboChannel.SelectedIndex + 1, m_lstBeamIds(cboBeam.SelectedIndex), cboGate.SelectedIndex + 1)
 
     End Sub
 
@@ -373,13 +374,16 @@ ErrHandler:
     ' Revision:   Original
     Private Sub cmdViewBeam_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdViewBeam.Click
 
+        ' A lookup that fails, as with no beam listed, is reported and the form stays open.
+        On Error GoTo ErrHandler
+
         Dim objBeam As Beam
 
         ' Clear the list
         listInfo.Items.Clear()
 
         ' Pointe the selected beam
-        objBeam = m_objChannels(cboChannel.SelectedIndex + 1).Beams(cboBeam.SelectedIndex + 1)
+        objBeam = m_objChannels(cboChannel.SelectedIndex + 1).Beams(m_lstBeamIds(cboBeam.SelectedIndex))
 
         ' Show beam's properties
         listInfo.Items.Add("Name: " & objBeam.Name)
@@ -389,6 +393,13 @@ ErrHandler:
         listInfo.Items.Add("IndexOffset: " & CStr(objBeam.ReferenceIndexOffset))
         listInfo.Items.Add("ScanOffset: " & CStr(objBeam.ReferenceScanOffset))
         listInfo.Items.Add("Skew: " & CStr(objBeam.Skew))
+
+        Exit Sub
+
+ErrHandler:
+
+        ' Show error message
+        MsgBox("Error: " & Err.Description)
 
     End Sub
 
@@ -456,6 +467,9 @@ ErrHandler:
     ' Revision:   Original
     Private Sub cmdViewDataGroup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdViewDataGroup.Click
 
+        ' A lookup that fails, as with no beam listed, is reported and the form stays open.
+        On Error GoTo ErrHandler
+
         Dim objDataGroup As DataGroup
 
         ' This text must match the placeholder added by ReadDataGroups exactly. Otherwise the
@@ -469,7 +483,7 @@ ErrHandler:
 
         Else
             ' Pointe the selected data group
-            objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(cboBeam.SelectedIndex + 1).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
+            objDataGroup = m_objChannels(cboChannel.SelectedIndex + 1).Beams(m_lstBeamIds(cboBeam.SelectedIndex)).Gates(cboGate.SelectedIndex + 1).DataGroups(cboDataGroup.SelectedIndex + 1)
 
             ' Clear the list
             listInfo.Items.Clear()
@@ -489,6 +503,13 @@ ErrHandler:
 
         End If  ' Else (Else part of No DataGroup)
 
+        Exit Sub
+
+ErrHandler:
+
+        ' Show error message
+        MsgBox("Error: " & Err.Description)
+
     End Sub
 
     ' Algorith:   Show the gate characteristics
@@ -498,10 +519,13 @@ ErrHandler:
     ' Revision:   Original
     Private Sub cmdViewGate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdViewGate.Click
 
+        ' A lookup that fails, as with no beam listed, is reported and the form stays open.
+        On Error GoTo ErrHandler
+
         Dim objGate As Gate
 
         ' Pointe the selected gate
-        objGate = m_objChannels(cboChannel.SelectedIndex + 1).Beams(cboBeam.SelectedIndex + 1).Gates(cboGate.SelectedIndex + 1)
+        objGate = m_objChannels(cboChannel.SelectedIndex + 1).Beams(m_lstBeamIds(cboBeam.SelectedIndex)).Gates(cboGate.SelectedIndex + 1)
 
         ' Clear the list
         listInfo.Items.Clear()
@@ -528,6 +552,13 @@ ErrHandler:
                 listInfo.Items.Add("Rectification: Unipolar Positif")
 
         End Select
+
+        Exit Sub
+
+ErrHandler:
+
+        ' Show error message
+        MsgBox("Error: " & Err.Description)
 
     End Sub
 
@@ -611,9 +642,16 @@ ErrHandler:
 
         Dim objBeam As RDTiffDefinition.Beam   ' Beam object
         Dim objBeams As RDTiffDefinition.Beams ' Beam collection
+        Dim intBeamId As Integer ' Collection index of the beam
 
         ' Clear the user interface
         cboBeam.Items.Clear()
+        m_lstBeamIds.Clear()
+        cboGate.Items.Clear()
+        cboDataGroup.Items.Clear()
+        cboBeam.Text = ""
+        cboGate.Text = ""
+        cboDataGroup.Text = ""
 
         ' Point the beam collection of
         objBeams = m_objChannels(ChannelId).Beams
@@ -621,12 +659,16 @@ ErrHandler:
         ' If there is at least one beam
         If (objBeams.Count > 0) Then
 
-            ' Only beams that have at least one gate are listed. An empty beam name is shown as
-            ' "Default".
+            ' Only beams that have at least one gate are listed, and m_lstBeamIds keeps the
+            ' collection index of each one listed. An empty beam name is shown as "Default".
             For Each objBeam In objBeams
+
+                intBeamId = intBeamId + 1
 
                 ' if there is at least one gate
                 If (objBeam.Gates.Count > 0) Then
+
+                    m_lstBeamIds.Add(intBeamId)
 
                     ' If the beam name is empty
                     If objBeam.Name = "" Then
@@ -645,8 +687,10 @@ ErrHandler:
 
             Next    ' Next beam
 
-            ' Move to the first beam
-            cboBeam.SelectedIndex = 0
+            ' Move to the first beam, if one has a gate
+            If (cboBeam.Items.Count > 0) Then
+                cboBeam.SelectedIndex = 0
+            End If
 
         End If  ' If there is at least one beam
 

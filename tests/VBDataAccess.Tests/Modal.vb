@@ -2,12 +2,16 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Answers the modal forms that a click opens, from a timer that ticks in their message loop:
-''' a message box is read and closed, the open-file dialog gets FileName (or Cancel when it is Nothing).
+''' Answers the modal forms that a click or a selection opens, from a timer that ticks in their message
+''' loop: a message box is read and closed, the open-file dialog gets FileName (or Cancel when it is Nothing).
 ''' </summary>
 Friend Module Modal
 
     Friend Function Click(ByVal objButton As Button, Optional ByVal FileName As String = Nothing) As List(Of String)
+        Return Answer(AddressOf objButton.PerformClick, FileName)
+    End Function
+
+    Friend Function Answer(ByVal objAction As Action, Optional ByVal FileName As String = Nothing) As List(Of String)
         Dim lstMessages As New List(Of String)
         Dim objTimer As New Timer With {.Interval = 50}
         AddHandler objTimer.Tick,
@@ -26,7 +30,7 @@ Friend Module Modal
                 Next
             End Sub
         objTimer.Start()
-        objButton.PerformClick()
+        objAction()
         objTimer.Stop()
         Return lstMessages
     End Function

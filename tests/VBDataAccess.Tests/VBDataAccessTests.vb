@@ -37,7 +37,7 @@ Public Class VBDataAccessTests
         OpenExample()
 
         Assert.Equal(m_strExample, m_objForm.txtFileName.Text)
-        Assert.Equal({"PE 0", "TOFD 1"}, Items(m_objForm.cboChannel))
+        Assert.Equal({"PE 0", "TOFD 1", "Idle 2"}, Items(m_objForm.cboChannel))
         Assert.Equal({"Default"}, Items(m_objForm.cboBeam))
         Assert.Equal({"Gate A", "Gate B"}, Items(m_objForm.cboGate))
         Assert.Equal({"A-scan", "Spectrum"}, Items(m_objForm.cboDataGroup))
@@ -50,7 +50,7 @@ Public Class VBDataAccessTests
         OpenExample()
         Assert.Empty(Modal.Click(m_objForm.BrowseTomoviewDataFile))
         Assert.Equal(m_strExample, m_objForm.txtFileName.Text)
-        Assert.Equal({"PE 0", "TOFD 1"}, Items(m_objForm.cboChannel))
+        Assert.Equal({"PE 0", "TOFD 1", "Idle 2"}, Items(m_objForm.cboChannel))
 
         Dim strBad As String = Path.GetTempFileName()
         File.WriteAllText(strBad, "not a data file")
@@ -78,6 +78,10 @@ Public Class VBDataAccessTests
         Assert.Equal({"Lateral"}, Items(m_objForm.cboGate))
         Assert.Equal({"TOFD"}, Items(m_objForm.cboDataGroup))
         Assert.Equal({True, True, True, True}, ReadControlsEnabled())
+
+        Assert.Empty(Modal.Answer(Sub() m_objForm.cboChannel.SelectedIndex = 2))
+        Assert.Empty(Items(m_objForm.cboBeam).Concat(Items(m_objForm.cboGate)).Concat(Items(m_objForm.cboDataGroup)))
+        Assert.Equal("", m_objForm.cboBeam.Text & m_objForm.cboGate.Text & m_objForm.cboDataGroup.Text)
     End Sub
 
     <Fact>
@@ -104,6 +108,12 @@ Public Class VBDataAccessTests
         m_objForm.cboGate.SelectedIndex = 1
         m_objForm.cmdViewDataGroup.PerformClick()
         Assert.Equal({"No DataGroup present on this gate"}, Items(m_objForm.listInfo))
+
+        Modal.Answer(Sub() m_objForm.cboChannel.SelectedIndex = 2)
+        For Each objButton As Button In {m_objForm.cmdViewBeam, m_objForm.cmdViewGate, m_objForm.cmdViewDataGroup}
+            Assert.StartsWith("Error: ", Assert.Single(Modal.Click(objButton)))
+        Next
+        Assert.False(m_objForm.IsDisposed)
     End Sub
 
     <Fact>
