@@ -13,6 +13,8 @@ Public Class VBDataAccessTests
     Private ReadOnly m_objForm As New VBDataAccess
 
     Public Sub New()
+        ' Mono's dialog would start in the folder it last used, or the Desktop: Open stops with a message where that is missing.
+        m_objForm.FileBrowserOpen.InitialDirectory = AppDomain.CurrentDomain.BaseDirectory
         m_objForm.Show()
     End Sub
 
