@@ -273,8 +273,8 @@ ErrHandler:
             End If
 
             ' Initialize x and y
-            txtX.Enabled = cmdReadAScan.Enabled
             ' The position boxes are only usable when an A-scan read is possible.
+            txtX.Enabled = cmdReadAScan.Enabled
             txtY.Enabled = cmdReadAScan.Enabled
         End If
 
@@ -307,9 +307,9 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         ' Clear the user interface
-        cboChannel.Items.Clear()
         ' The lists are emptied before the file is closed so that no list still holds items from
         ' the closed file.
+        cboChannel.Items.Clear()
         cboBeam.Items.Clear()
         cboGate.Items.Clear()
         cboDataGroup.Items.Clear()
@@ -338,10 +338,10 @@ ErrHandler:
     ' Revision:  Original
     Private Sub UpdateUI(ByVal blnFileLoaded As Boolean)
 
-        ' Set the information buttons access
-        cmdViewBeam.Enabled = blnFileLoaded
         ' When a file loads, the read buttons are not enabled here. ReadDataGroups and
         ' cboDataGroup_SelectedIndexChanged set them for the current selection.
+        ' Set the information buttons access
+        cmdViewBeam.Enabled = blnFileLoaded
         cmdViewChannel.Enabled = blnFileLoaded
         cmdViewDataGroup.Enabled = blnFileLoaded
         cmdViewGate.Enabled = blnFileLoaded
@@ -356,9 +356,9 @@ ErrHandler:
         If Not blnFileLoaded Then
 
             ' Disable the data reading
-            txtX.Enabled = False
             ' With no file loaded, every read control is forced off, whatever the last selection
             ' enabled.
+            txtX.Enabled = False
             txtY.Enabled = False
             cmdReadAScan.Enabled = False
             cmdReadData.Enabled = False
@@ -797,8 +797,8 @@ ErrHandler:
             cboDataGroup.SelectedIndex = 0
 
             ' Disable the interface
-            cmdReadData.Enabled = False
             ' Every read control is disabled while the placeholder is selected.
+            cmdReadData.Enabled = False
             cmdReadAScan.Enabled = False
             txtX.Enabled = False
             txtY.Enabled = False
